@@ -93,7 +93,7 @@ Public Class Form1
         Dim text As String
         text = "Code39" & vbCrLf
         text &= "06902083887407" & vbCrLf
-        text &= "k" & "E" & Chr(CInt(NumericUpDownL.Value)) & "0B" & "*06902083887407*" & vbCrLf
+        text &= GS & "k" & "E" & Chr(CInt(NumericUpDownL.Value)) & "0B" & "*06902083887407*" & vbCrLf
         text &= vbCrLf & vbCrLf & vbCrLf & "- "
 
         prntxt(text)
