@@ -47,9 +47,10 @@ Public Class Form2
 
     Public Function readSubKey(ByVal PrinterCountName As String) As String
         Try
-            If PrinterCountName <> Nothing Then
+            If PrinterCountName = Nothing Then
                 Return ""
             End If
+            readSubKey = PrinterCountName
             Const StrPathRoot = "SYSTEM\CurrentControlSet\Control\DeviceClasses"
             Dim Key As Microsoft.Win32.RegistryKey
             ' This key is opened for writing, so it needs write access to HKLM. Any failure ends
@@ -70,16 +71,13 @@ Public Class Form2
                                 ListBox1.Items.Add("  |---" & reg.Name)
                                 ListBox1.Items.Add("      |---" + subsubKeyNames(j).ToString)
                                 Dim SymbolicLink = reg.Name & "\" & subsubKeyNames(j).ToString & "\#"
-                                ' Each match replaces PrinterCountName, so later subkeys are
-                                ' compared against this link.
-                                PrinterCountName = My.Computer.Registry.GetValue(SymbolicLink, "SymbolicLink", "")
-                                ListBox1.Items.Add("            |---" & PrinterCountName)
+                                readSubKey = My.Computer.Registry.GetValue(SymbolicLink, "SymbolicLink", "")
+                                ListBox1.Items.Add("            |---" & readSubKey)
                             End If
                         Next
                     End If
                 Next
             End If
-            readSubKey = PrinterCountName
         Catch ex As Exception
             ' Errors come back as message text, so a caller cannot tell an error from a path.
             readSubKey = ex.Message
@@ -193,9 +191,7 @@ Public Class Form2
     Function ListAllPorts() As String()
         Dim p As String
         Dim num As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", "Count", "0")
-        ' The upper bound is num + serial count + 5. With two USB entries and two serial ports,
-        ' the bound is 9 and the last index filled is 8, so the top slot stays Nothing.
-        ReDim ports(num + My.Computer.Ports.SerialPortNames.Count + 5)
+        ReDim ports(num + My.Computer.Ports.SerialPortNames.Count + 4)
         ports(0) = "LPT1"
         ports(1) = "LPT2"
         ports(2) = "USB"
@@ -258,15 +254,13 @@ Public Class Form2
         If ListBox1.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        Me.Text = ListBox1.SelectedItem.ToString.Replace("  [2]|---", "").Replace("  |---", "").Replace("      |---", "").Replace("            |---", "")
-        ' The clipboard receives the item with its tree prefix still attached, not the stripped
-        ' title.
-        My.Computer.Clipboard.SetText(ListBox1.SelectedItem.ToString)
+        Me.Text = ListBox1.SelectedItem.ToString.Replace("            |---", "").Replace("      |---", "").Replace("  [2]|---", "").Replace("  |---", "")
+        My.Computer.Clipboard.SetText(Me.Text)
         MsgBox("复制到剪贴板")
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Me.Text = ListBox1.SelectedItem.ToString.Replace("  [2]|---", "").Replace("  |---", "").Replace("      |---", "").Replace("            |---", "")
+        Me.Text = ListBox1.SelectedItem.ToString.Replace("            |---", "").Replace("      |---", "").Replace("  [2]|---", "").Replace("  |---", "")
     End Sub
 
 
