@@ -26,8 +26,8 @@ Public Class Form1
         text += ESC & "d" & Chr(4) 'Print feed lines
 
         'Print HRI ---------------
-        text += ESC & "a" & Chr(1) 'Center
         text += ESC & "@" 'Reset to defaults
+        text += ESC & "a" & Chr(1) 'Center
         text += "CODE39"
         text += ESC & "@" 'Reset to defaults
 
@@ -201,17 +201,18 @@ Public Class Form1
 
         Try
             If RadioButtonSocket.Checked = True Then
+                Dim sct As Net.Sockets.Socket = New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, _
+                         Net.Sockets.SocketType.Stream, _
+                         Net.Sockets.ProtocolType.Tcp)
                 Try
-                    Dim sct As Net.Sockets.Socket = New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, _
-                             Net.Sockets.SocketType.Stream, _
-                             Net.Sockets.ProtocolType.Tcp)
                     Dim IP As IPAddress = IPAddress.Parse(TextBoxIP.Text)
                     Dim iPEnd = New Net.IPEndPoint(IP, CInt(TextBoxPort.Text))
                     sct.Connect(iPEnd)
-                    sct.Send(System.Text.Encoding.ASCII.GetBytes(pentxt))
+                    sct.Send(System.Text.Encoding.GetEncoding("GB2312").GetBytes(pentxt))
                     sct.Close()
                     TextBox1.Text = "Send!"
                 Catch ex As Exception
+                    sct.Close()
                     TextBox1.Text = ex.Message
                 End Try
                 Exit Sub
@@ -396,10 +397,14 @@ Public Class Form1
         text &= "NO.COD." & TextBoxBarcode.Text
 
         out = ESC_POS.PrintTicketTest(text, Now, Now, True, 0)
-        My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", out, False, System.Text.Encoding.GetEncoding("GB2312"))
+        Try
+            My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", out, False, System.Text.Encoding.GetEncoding("GB2312"))
 
-        tmp = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-        Dim result As String = Shell(tmp, AppWinStyle.Hide)
+            tmp = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
+            Dim result As String = Shell(tmp, AppWinStyle.Hide)
+        Catch ex As Exception
+            MsgBox("网络打印错误")
+        End Try
 
 
     End Sub

@@ -53,9 +53,8 @@ Public Class Form2
             readSubKey = PrinterCountName
             Const StrPathRoot = "SYSTEM\CurrentControlSet\Control\DeviceClasses"
             Dim Key As Microsoft.Win32.RegistryKey
-            ' This key is opened for writing, so it needs write access to HKLM. Any failure ends
-            ' up in the Catch below.
-            Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StrPathRoot, True)
+            ' The key is opened read-only. Any failure ends up in the Catch below.
+            Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StrPathRoot, False)
             Dim i, j As Integer
             If Key.SubKeyCount > 0 Then
                 Dim subKeyNames As String() = Key.GetSubKeyNames
@@ -63,7 +62,7 @@ Public Class Form2
 
                     Dim StrPath As String = "SYSTEM\CurrentControlSet\Control\DeviceClasses\" & subKeyNames(i).ToString
                     Dim reg As Microsoft.Win32.RegistryKey
-                    reg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StrPath, True)
+                    reg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StrPath, False)
                     If reg.SubKeyCount > 0 Then
                         Dim subsubKeyNames As String() = reg.GetSubKeyNames
                         For j = 0 To subsubKeyNames.GetLength(0) - 1
@@ -76,8 +75,10 @@ Public Class Form2
                             End If
                         Next
                     End If
+                    reg.Close()
                 Next
             End If
+            Key.Close()
         Catch ex As Exception
             ' Errors come back as message text, so a caller cannot tell an error from a path.
             readSubKey = ex.Message

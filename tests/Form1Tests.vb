@@ -32,7 +32,7 @@ Public Class Form1Tests
         form.RadioButtonSocket.Checked = True
         button.PerformClick()
         Assert.Equal("Send!", form.TextBox1.Text)
-        Return Received(Text.Encoding.ASCII)
+        Return Received(Text.Encoding.GetEncoding("GB2312"))
     End Function
 
     <Fact>
@@ -60,9 +60,9 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ButtonDirectPrn_PrintsTicketWithBarcodeNumberAndText()
-        form.TextBox1.Text = "hello"
+        form.TextBox1.Text = "hello 中文"
         Dim sent = PrintBySocket(form.ButtonDirectPrn)
-        Assert.StartsWith(ESC & "@" & ESC & "a" & Chr(0) & ESC & "E" & Chr(1) & "xxx" & vbCrLf & "NO.COD.123456789" & vbCrLf & "hello" & ESC & "E" & Chr(0), sent)
+        Assert.StartsWith(ESC & "@" & ESC & "a" & Chr(0) & ESC & "E" & Chr(1) & "xxx" & vbCrLf & "NO.COD.123456789" & vbCrLf & "hello 中文" & ESC & "E" & Chr(0), sent)
         Assert.EndsWith(GS & "VA" & Chr(3), sent)
     End Sub
 
@@ -117,6 +117,15 @@ Public Class Form1Tests
         Assert.Equal(ticket, IO.File.ReadAllText("C:\prnfile.txt", gb2312))
         form.ButtonSpecFun.PerformClick()
         Assert.Contains("RENNONO 中文 ", Received(gb2312))
+
+        ' A file that cannot be written ends in a message, not in a crash.
+        IO.File.Delete("C:\prnfile.txt")
+        IO.Directory.CreateDirectory("C:\prnfile.txt")
+        Try
+            Assert.True(Form2Tests.MessageShownBy(AddressOf form.ButtonPrnNetPrint.PerformClick))
+        Finally
+            IO.Directory.Delete("C:\prnfile.txt")
+        End Try
     End Sub
 
     <Fact>

@@ -66,11 +66,21 @@ Public Class Form2Tests
     <Fact>
     Public Sub ListBox1DoubleClick_CopiesLineWithoutPrefix_AndButton2StoresIt()
         form.ListBox1.SelectedIndex = 3
-        Dim closer As New Timer With {.Interval = 300, .Enabled = True}
-        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Last(Function(f) f.GetType().Name = "MessageBoxForm").Close()
-        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.ListBox1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
-        closer.Dispose()
+        Assert.True(MessageShownBy(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.ListBox1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})))
         form.Button2.PerformClick()
         Assert.Equal(PrinterPath, ESC_POS.My.Settings.DirectPrint_Port)
     End Sub
+
+    ' Runs the action and closes the message box that it shows; tells whether one was shown.
+    Friend Shared Function MessageShownBy(action As Action) As Boolean
+        Dim shown = False
+        Dim closer As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler closer.Tick, Sub()
+                                    Application.OpenForms.Cast(Of Form).Last(Function(f) f.GetType().Name = "MessageBoxForm").Close()
+                                    shown = True
+                                End Sub
+        action()
+        closer.Dispose()
+        Return shown
+    End Function
 End Class
