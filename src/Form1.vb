@@ -11,7 +11,7 @@ Public Class Form1
 
     Public Declare Function CreateFile Lib "kernel32" Alias "CreateFileA" (ByVal lpFileName As String, ByVal dwDesiredAccess As Integer, ByVal dwShareMode As Integer, ByVal lpSecurityAttributes As Integer, ByVal dwCreationDisposition As Integer, ByVal dwFlagsAndAttributes As Integer, ByVal hTemplateFile As Integer) As IntPtr
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBarcodes.Click
+    Private Sub ButtonBarcodes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBarcodes.Click
 
         'This code pritns a receipt.
 
@@ -89,7 +89,7 @@ Public Class Form1
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button39code.Click
+    Private Sub Button39code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button39code.Click
         Dim text As String
         text = "Code39" & vbCrLf
         text &= "06902083887407" & vbCrLf
@@ -124,7 +124,7 @@ Public Class Form1
     End Function
 
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25code.Click
+    Private Sub Button25code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25code.Click
         Dim text As String = ""
 
         Dim dfd As Integer = IIf(RadioButton4.Checked, 0, IIf(RadioButton5.Checked, 1, 2))
@@ -177,7 +177,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDirectPrn.Click
+    Private Sub ButtonDirectPrn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDirectPrn.Click
         Dim text As String
         Dim out As String
         Dim tmp As String
@@ -387,7 +387,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ButtonPrnNetPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrnNetPrint.Click
+    Private Sub ButtonPrnNetPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrnNetPrint.Click
 
         Dim text As String
         Dim out As String
@@ -409,11 +409,11 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCfgUsb.Click
+    Private Sub ButtonCfgUsb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCfgUsb.Click
         Form2.Show()
     End Sub
 
-    Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSpecFun.Click
+    Private Sub ButtonSpecFun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSpecFun.Click
         Dim text As String = ""
         text = ESC & "@"
         text += ESC & "t" & Chr(6)
@@ -462,7 +462,7 @@ Public Class Form1
 
 
     End Function
-    Private Sub Button7_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCash.Click
+    Private Sub ButtonCash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCash.Click
         Dim text As String = ""
         text = pulse()
 

@@ -243,10 +243,9 @@ Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handler serves the "save as device name" button. It stores the
-    ''' readPrnGUIDKey result, while ButtonSavePrnCfg stores the raw ListBox2 entry.
+    ''' Stores the readPrnGUIDKey result, while ButtonSavePrnCfg stores the raw ListBox2 entry.
     ''' </summary>
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSavePrnCfg2.Click
+    Private Sub ButtonSavePrnCfg2_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSavePrnCfg2.Click
         My.Settings.DirectPrint_Port = readPrnGUIDKey(ListBox2.Text)
 
     End Sub
@@ -265,7 +264,7 @@ Public Class Form2
     End Sub
 
 
-    Private Sub Button2_Click_1(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         ' Whatever text is on the clipboard is stored as is, and an empty clipboard stores "".
         My.Settings.DirectPrint_Port = My.Computer.Clipboard.GetText
 
