@@ -127,9 +127,9 @@ Public Class Form1
     Private Sub Button25code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25code.Click
         Dim text As String = ""
 
-        Dim dfd As Integer = IIf(RadioButton4.Checked, 0, IIf(RadioButton5.Checked, 1, 2))
+        Dim alignment As Integer = IIf(RadioButton4.Checked, 0, IIf(RadioButton5.Checked, 1, 2))
 
-        text = PosTitleStr(dfd, CheckBoxBold.Checked, CInt(NumericUpDownFontsize.Value), "xxxxxxxxxxx")
+        text = PosTitleStr(alignment, CheckBoxBold.Checked, CInt(NumericUpDownFontsize.Value), "xxxxxxxxxxx")
 
 
         text += ESC & "@" 'Reset to defaults
@@ -282,7 +282,7 @@ Public Class Form1
         Try
             Dim singleData1 As Integer = 0    '奇数位顺序和
             Dim singleData2 As Integer = 0    '偶数位顺序和
-            Dim sigleData3 As Integer = 0
+            Dim checkDigit As Integer = 0
             Dim digitData As Integer = 0
             Dim oData As Integer = 0
             Dim i As Short   '奇数位计数
@@ -301,10 +301,10 @@ Public Class Form1
 
                 digitData = singleData1 + singleData2    '求未位
                 digitData = CInt(digitData.ToString.Substring(Len(digitData.ToString) - 1, 1))
-                sigleData3 = 10 - digitData    '求得校验码
+                checkDigit = 10 - digitData    '求得校验码
 
-                sigleData3 = CInt(sigleData3.ToString.Substring(Len(sigleData3.ToString) - 1, 1))
-                input = input & sigleData3 '把校验位加在最后一位
+                checkDigit = CInt(checkDigit.ToString.Substring(Len(checkDigit.ToString) - 1, 1))
+                input = input & checkDigit '把校验位加在最后一位
             Else  '如果字符串input的长度为偶数，则从左至右取，每2个字符位取1位转换成数字，奇数位取数总和，偶数位取数总和*3，8为13位，7为12位，O为11位、1为10位、2为9位、3为8位、4为7位、5为6位，6为5位、7为4位、8为3位、9为2位，得出的数个位加上校验码即为13位、12位、11位、10位、9位、8位、7位、6位、5位、4位、3位，2位，所得出的数大于校验码，则与二者的差作为校验码，否则与20的差作为校验码，然后把校验位加在最后一位
                 For i = 1 To input.Length Step 2
                     oData = CInt(input.Substring(i - 1, 1))
@@ -319,10 +319,10 @@ Public Class Form1
                 singleData2 = singleData2 * 3    '乘以3
                 digitData = singleData1 + singleData2    '求未位
                 digitData = CInt(digitData.ToString.Substring(Len(digitData.ToString) - 1, 1))
-                sigleData3 = 10 - digitData    '求得校验码
+                checkDigit = 10 - digitData    '求得校验码
 
-                sigleData3 = CInt(sigleData3.ToString.Substring(Len(sigleData3.ToString) - 1, 1))
-                input = "0" & input & sigleData3 '把校验位加在最后一位
+                checkDigit = CInt(checkDigit.ToString.Substring(Len(checkDigit.ToString) - 1, 1))
+                input = "0" & input & checkDigit '把校验位加在最后一位
             End If
             Return input
         Catch ex As Exception

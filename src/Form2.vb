@@ -32,25 +32,25 @@ Public Class Form2
         If PrinterCount > 0 Then
             Dim iValueName As Integer = 0
             For i = iValueName To CInt(PrinterCount) - 1
-                Dim PrinterCountCount As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
-                ListBox1.Items.Add(PrinterCountCount)
-                ListBox2.Items.Add(PrinterCountCount)
+                Dim PrinterInstanceId As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
+                ListBox1.Items.Add(PrinterInstanceId)
+                ListBox2.Items.Add(PrinterInstanceId)
                 ' This turns a device path into the form of a DeviceClasses subkey name, for
                 ' example "USB\A\1" becomes "##?#USB#A#1".
-                Dim PrinterCountName = "##?#" + Replace(PrinterCountCount, "\", "#")
-                readSubKey(PrinterCountName)
-                ListBox1.Items.Add("  [2]|---" & readPrnGUIDKey(PrinterCountCount))
+                Dim PrinterKeyName = "##?#" + Replace(PrinterInstanceId, "\", "#")
+                readSubKey(PrinterKeyName)
+                ListBox1.Items.Add("  [2]|---" & readPrnGUIDKey(PrinterInstanceId))
             Next
         End If
 
     End Sub
 
-    Public Function readSubKey(ByVal PrinterCountName As String) As String
+    Public Function readSubKey(ByVal PrinterKeyName As String) As String
         Try
-            If PrinterCountName = Nothing Then
+            If PrinterKeyName = Nothing Then
                 Return ""
             End If
-            readSubKey = PrinterCountName
+            readSubKey = PrinterKeyName
             Const StrPathRoot = "SYSTEM\CurrentControlSet\Control\DeviceClasses"
             Dim Key As Microsoft.Win32.RegistryKey
             ' The key is opened read-only. Any failure ends up in the Catch below.
@@ -66,7 +66,7 @@ Public Class Form2
                     If reg.SubKeyCount > 0 Then
                         Dim subsubKeyNames As String() = reg.GetSubKeyNames
                         For j = 0 To subsubKeyNames.GetLength(0) - 1
-                            If subsubKeyNames(j).ToString.IndexOf(PrinterCountName) <> -1 Then
+                            If subsubKeyNames(j).ToString.IndexOf(PrinterKeyName) <> -1 Then
                                 ListBox1.Items.Add("  |---" & reg.Name)
                                 ListBox1.Items.Add("      |---" + subsubKeyNames(j).ToString)
                                 Dim SymbolicLink = reg.Name & "\" & subsubKeyNames(j).ToString & "\#"
@@ -137,7 +137,7 @@ Public Class Form2
         ' accepted a test print can be saved.
         ButtonSavePrnCfg.Enabled = False
         ButtonSavePrnCfg2.Enabled = ButtonSavePrnCfg.Enabled
-        Dim rr As String = PrintTicketTest("xxx" & vbCrLf & "NO.COD.", Now, Now, True, 0)
+        Dim ticket As String = PrintTicketTest("xxx" & vbCrLf & "NO.COD.", Now, Now, True, 0)
         Dim PORTNAME As String = readPrnGUIDKey(ListBox2.Text)
         Dim HANDLE As IntPtr
         Try
@@ -165,7 +165,7 @@ Public Class Form2
             ' ANSI bytes rather than UTF-8.
             Dim fileWrite As StreamWriter = New StreamWriter(FILESTREAM, System.Text.Encoding.Default)
 
-            fileWrite.Write(rr)
+            fileWrite.Write(ticket)
 
             ' Closing the writer flushes its buffer and closes the FileStream. The text only
             ' reaches the port at this point.
@@ -199,13 +199,13 @@ Public Class Form2
         ports(3) = "Pi"
         ports(4) = "\\网络打印机"
         Dim n As Integer = 4
-        Dim PrinterCountCount As String
+        Dim PrinterInstanceId As String
 
         If num > 0 Then
             For i = 0 To CInt(num) - 1
-                PrinterCountCount = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
+                PrinterInstanceId = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
                 n += 1
-                ports(n) = PrinterCountCount
+                ports(n) = PrinterInstanceId
             Next
         End If
         For Each p In My.Computer.Ports.SerialPortNames

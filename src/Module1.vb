@@ -30,9 +30,9 @@ Module Module1
         Const StrPathRoot = "SYSTEM\CurrentControlSet\Control\DeviceClasses\{28d78fad-5a12-11d1-ae5b-0000f803a951}"
         Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(StrPathRoot)
             If Key Is Nothing Then Return ""
-            Dim PrinterCountName As String = ("##?#" & Replace(name, "\", "#")).ToLower
+            Dim PrinterKeyName As String = ("##?#" & Replace(name, "\", "#")).ToLower
             For Each subKeyName As String In Key.GetSubKeyNames
-                If subKeyName.ToLower.IndexOf(PrinterCountName) <> -1 Then
+                If subKeyName.ToLower.IndexOf(PrinterKeyName) <> -1 Then
                     Return My.Computer.Registry.GetValue(Key.Name & "\" & subKeyName & "\#", "SymbolicLink", "")
                 End If
             Next
