@@ -73,7 +73,7 @@ Public Class Form1
             If ((RadioButton2.Checked = True) Or (RadioButton3.Checked = True)) Then
                 My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", text, False, System.Text.Encoding.GetEncoding("GB2312"))
                 Dim paras As String = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-                Dim result As String = Shell(paras, AppWinStyle.Hide)
+                Shell(paras, AppWinStyle.Hide)
             End If
         Catch ex As Exception
             MsgBox("网络打印错误")
@@ -168,7 +168,7 @@ Public Class Form1
             If ((RadioButton2.Checked = True) Or (RadioButton3.Checked = True)) Then
                 My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", text, False, System.Text.Encoding.GetEncoding("GB2312"))
                 Dim paras As String = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-                Dim result As String = Shell(paras, AppWinStyle.Hide)
+                Shell(paras, AppWinStyle.Hide)
             End If
         Catch ex As Exception
             MsgBox("网络打印错误")
@@ -180,7 +180,6 @@ Public Class Form1
     Private Sub ButtonDirectPrn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDirectPrn.Click
         Dim text As String
         Dim out As String
-        Dim tmp As String
         makecodebar()
         text = "xxx" & vbCrLf
         text &= "NO.COD." & TextBoxBarcode.Text & vbCrLf
@@ -234,11 +233,7 @@ Public Class Form1
                 MsgBox("没有连接打印机或者打印机端口不是LPT1")
                 Exit Sub
             End If
-            Dim line As String = vbCrLf '仅起分隔作用
-            Dim escape As String = Chr(27)
-            Dim GS As String = Chr(29)
             Dim fs As New IO.FileStream(vLPT1, IO.FileAccess.ReadWrite)
-            Dim sr As New IO.StreamReader(fs)
             Dim sw As New IO.StreamWriter(fs, System.Text.Encoding.Default)
             sw.Write(pentxt)
 
@@ -257,7 +252,6 @@ Public Class Form1
 
     Private Sub makecodebar()
         If TextBoxBarcode.TextLength > 0 Then
-            Dim GS As String = Chr(29)
             Dim line As String = vbCrLf '仅起分隔作用
             If RadioButton25.Checked = True Then
                 barcodeNo = line & "Interleaved 2 of 5" & line & GS & "h" & Chr(CInt(NumericUpDownH.Value)) & GS & "k" & "F" & Chr(CInt(NumericUpDownL.Value)) & "0B" & StringToIndustrial2of5Code(TextBoxBarcode.Text)
@@ -337,7 +331,7 @@ Public Class Form1
         Dim checkChar As Char
         Try
             Dim checksum As Long = 104
-            Dim checkValue As Object
+            Dim checkValue As Long
             Dim charValue As Integer
             Dim i As Short
             For i = 1 To input.Length
@@ -401,7 +395,7 @@ Public Class Form1
             My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", out, False, System.Text.Encoding.GetEncoding("GB2312"))
 
             tmp = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-            Dim result As String = Shell(tmp, AppWinStyle.Hide)
+            Shell(tmp, AppWinStyle.Hide)
         Catch ex As Exception
             MsgBox("网络打印错误")
         End Try
@@ -447,7 +441,7 @@ Public Class Form1
             If ((RadioButton2.Checked = True) Or (RadioButton3.Checked = True)) Then
                 My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", text, False, System.Text.Encoding.GetEncoding("GB2312"))
                 Dim paras As String = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-                Dim result As String = Shell(paras, AppWinStyle.Hide)
+                Shell(paras, AppWinStyle.Hide)
             End If
         Catch ex As Exception
             MsgBox("网络打印错误")
@@ -477,7 +471,7 @@ Public Class Form1
             If ((RadioButton2.Checked = True) Or (RadioButton3.Checked = True)) Then
                 My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", text, False, System.Text.Encoding.GetEncoding("GB2312"))
                 Dim paras As String = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-                Dim result As String = Shell(paras, AppWinStyle.Hide)
+                Shell(paras, AppWinStyle.Hide)
             End If
         Catch ex As Exception
             MsgBox("网络打印错误")
@@ -496,7 +490,7 @@ Public Class Form1
         My.Computer.FileSystem.WriteAllText("C:\prnfile.txt", out, False, System.Text.Encoding.GetEncoding("GB2312"))
 
         tmp = "print /D:" & TextBoxNetPrn.Text & " C:\prnfile.txt"
-        Dim result As String = Shell(tmp, AppWinStyle.Hide)
+        Shell(tmp, AppWinStyle.Hide)
 
 
     End Sub

@@ -27,11 +27,10 @@ Public Class Form2
 
 
     Private Sub Form2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Dim PrinterCount As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", "Count", "0")
+        Dim PrinterCount As Integer = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", "Count", "0")
         Debug.Print(PrinterCount)
         If PrinterCount > 0 Then
-            Dim iValueName As Integer = 0
-            For i = iValueName To CInt(PrinterCount) - 1
+            For i = 0 To PrinterCount - 1
                 Dim PrinterInstanceId As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
                 ListBox1.Items.Add(PrinterInstanceId)
                 ListBox2.Items.Add(PrinterInstanceId)
@@ -154,13 +153,9 @@ Public Class Form2
                 MsgBox("打开端口异常")
                 Exit Sub
             End If
-            Dim CLF As String = Chr(&HD) & Chr(&HA)
-            Dim ESC As String = Chr(&H1B)
-            Dim GS As String = Chr(&H1D)
             ' The stream takes ownership of the handle, so closing the stream also releases the
             ' port.
             Dim FILESTREAM As FileStream = New FileStream(HANDLE, FileAccess.ReadWrite)
-            Dim FileRead As StreamReader = New StreamReader(FILESTREAM)
             ' Encoding.Default is the system ANSI code page, so Chinese ticket text is sent as
             ' ANSI bytes rather than UTF-8.
             Dim fileWrite As StreamWriter = New StreamWriter(FILESTREAM, System.Text.Encoding.Default)
@@ -191,7 +186,7 @@ Public Class Form2
 
     Function ListAllPorts() As String()
         Dim p As String
-        Dim num As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", "Count", "0")
+        Dim num As Integer = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", "Count", "0")
         ReDim ports(num + My.Computer.Ports.SerialPortNames.Count + 4)
         ports(0) = "LPT1"
         ports(1) = "LPT2"
@@ -202,7 +197,7 @@ Public Class Form2
         Dim PrinterInstanceId As String
 
         If num > 0 Then
-            For i = 0 To CInt(num) - 1
+            For i = 0 To num - 1
                 PrinterInstanceId = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\usbprint\Enum", CStr(i), "0")
                 n += 1
                 ports(n) = PrinterInstanceId
@@ -218,21 +213,21 @@ Public Class Form2
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         ListAllPorts()
-        Dim _num As String = ports.Length
+        Dim portCount As Integer = ports.Length
         Dim i, j As Integer
         ' The combo box is rebuilt only when the port count changes. Otherwise changed entries are
         ' updated in place, so the list does not flicker on each one-second tick.
-        If CInt(_num) <> ComboBoxDirectPrint.Items.Count Then
+        If portCount <> ComboBoxDirectPrint.Items.Count Then
 
             ComboBoxDirectPrint.Items.Clear()
-            If _num > 0 Then
-                For i = 0 To CInt(_num) - 1
+            If portCount > 0 Then
+                For i = 0 To portCount - 1
                     ComboBoxDirectPrint.Items.Add(IIf(ports(i) <> Nothing, ports(i), ""))
                 Next
             End If
         Else
-            If _num > 0 Then
-                For j = 0 To CInt(_num) - 1
+            If portCount > 0 Then
+                For j = 0 To portCount - 1
                     ' A Nothing string equals "" in VB, so empty slots are never reassigned here.
                     If ComboBoxDirectPrint.Items(j) <> ports(j) Then
                         ComboBoxDirectPrint.Items(j) = IIf(ports(j) <> Nothing, ports(j), "")
